@@ -97,33 +97,23 @@ Public Class i8094MF
     End Sub
 
     Public Shared Sub i8094MF_SET_MAX_V(ByVal cardNo As UShort, ByVal axis As UShort, ByVal data As UInteger)
-        For Each a As Axis In AxesOf(cardNo, axis)
-            a.MaxV = data
-        Next
+        AxesOf(cardNo, axis).ForEach(Sub(a) a.MaxV = data)
     End Sub
 
     Public Shared Sub i8094MF_SET_V(ByVal cardNo As UShort, ByVal axis As UShort, ByVal data As UInteger)
-        For Each a As Axis In AxesOf(cardNo, axis)
-            a.V = data
-        Next
+        AxesOf(cardNo, axis).ForEach(Sub(a) a.V = data)
     End Sub
 
     Public Shared Sub i8094MF_SET_LP(ByVal cardNo As UShort, ByVal axis As UShort, ByVal data As Integer)
-        For Each a As Axis In AxesOf(cardNo, axis)
-            a.LP = data
-        Next
+        AxesOf(cardNo, axis).ForEach(Sub(a) a.LP = data)
     End Sub
 
     Public Shared Sub i8094MF_SET_EP(ByVal cardNo As UShort, ByVal axis As UShort, ByVal data As Integer)
-        For Each a As Axis In AxesOf(cardNo, axis)
-            a.EP = data
-        Next
+        AxesOf(cardNo, axis).ForEach(Sub(a) a.EP = data)
     End Sub
 
     Public Shared Sub i8094MF_SERVO_ON(ByVal cardNo As UShort, ByVal axis As UShort)
-        For Each a As Axis In AxesOf(cardNo, axis)
-            a.ServoOn = True
-        Next
+        AxesOf(cardNo, axis).ForEach(Sub(a) a.ServoOn = True)
     End Sub
 
     Public Shared Sub i8094MF_FIXED_MOVE(ByVal cardNo As UShort, ByVal axis As UShort, ByVal pulses As Integer)
