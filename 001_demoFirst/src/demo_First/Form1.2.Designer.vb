@@ -7,6 +7,7 @@ Partial Public Class Form1
     End Sub
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.Container
+    Friend WithEvents Button1 As System.Windows.Forms.Button
     ' NOTE: The following procedure is required by the Windows Form Designer
     ' It can be modified using the Windows Form Designer.  
     ' Do not modify it using the code editor.

@@ -8,6 +8,9 @@ namespace demo_first
 {
 	public partial class Form1 : System.Windows.Forms.Form
 	{
+		private System.Windows.Forms.Button button1;
+		private bool Driver_Open;
+		private UInt16 cardNo, AXIS_X, AXIS_Y, AXIS_Z, AXIS_U, AXIS_XY, AXIS_XZ, AXIS_XU, AXIS_YZ, AXIS_YU, AXIS_ZU, AXIS_XYZ, AXIS_XYU, AXIS_XZU, AXIS_YZU, AXIS_XYZU, YES, NO, ON, OFF;
 
 		public Form1()
 		{
