@@ -102,11 +102,13 @@ Public Class Form1
 
         ' This loop runs on the UI thread, so the handler returns only after STOP_WAIT gives
         ' something other than NO.
+        Button4.Enabled = False
         While i8094MF_STOP_WAIT(cardNo, AXIS) = NO
             i8094MF_NET.i8094MF.system.DoEvents()
             System.Threading.Thread.Sleep(1)
             TextBox2.Text = i8094MF_GET_LP(cardNo, AXIS_X)
         End While
+        Button4.Enabled = True
 
         TextBox2.Text = i8094MF_GET_LP(cardNo, AXIS)
     End Sub

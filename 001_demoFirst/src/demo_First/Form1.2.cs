@@ -98,11 +98,13 @@ namespace demo_first
 				i8094MF.i8094MF_FIXED_MOVE(cardNo,t_axis,10000);//.相对增量移动该轴
 				// Pumping events and sleeping 1 ms keeps the form responsive while the axis is
 				// still moving.
+				button1.Enabled = false;
 				while(i8094MF.i8094MF_STOP_WAIT(cardNo,t_axis)==NO)//.等待该轴停止移动
 				{
 					i8094MF.system.DoEvents();
 					System.Threading.Thread.Sleep(1);
 				}
+				button1.Enabled = true;
 				long adpos = i8094MF.i8094MF_GET_LP(cardNo,t_axis);//.读取该轴的指令位置
 			}
 			

@@ -75,10 +75,12 @@ Partial Public Class Form1
 
             ' Polls until STOP_WAIT for X returns nonzero. The handler does not return until then,
             ' and each pass sleeps 1 ms.
+            Button1.Enabled = False
             While i8094MF_STOP_WAIT(cardNo, AXIS_X) = 0
                 i8094MF_NET.i8094MF.system.DoEvents()
                 Threading.Thread.Sleep(1)
             End While
+            Button1.Enabled = True
             lp = i8094MF_GET_LP(cardNo, AXIS_X)
 
         Else

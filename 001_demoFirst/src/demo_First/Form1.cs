@@ -70,11 +70,13 @@ namespace demo_first
 				i8094MF.i8094MF_FIXED_MOVE(cardNo,axis,10000);
 				// Polls until STOP_WAIT stops returning NO (0); DoEvents keeps the form responsive
 				// while the click handler blocks.
+				button1.Enabled = false;
 				while( i8094MF.i8094MF_STOP_WAIT(cardNo,axis)==NO)
 				{
 					i8094MF.system.DoEvents();
 					System.Threading.Thread.Sleep(1);
 				}	
+				button1.Enabled = true;
 				i8094MF.i8094MF_GET_LP(cardNo,axis);
 			}
 			else

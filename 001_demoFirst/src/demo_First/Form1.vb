@@ -128,6 +128,7 @@ Public Class Form1
             ' Polls until the call returns non-zero. There is no timeout, so the click handler
             ' stays here as long as the axis reports 0. Sleep(1) keeps the loop from spinning at
             ' full CPU rate.
+            Button1.Enabled = False
             While (i8094MF_STOP_WAIT(cardNo, iAxis) = 0)
 
                 '// 메세지를 받을수 있을 때 까지 세타기법을 이용하여 대기  
@@ -135,6 +136,7 @@ Public Class Form1
                 System.Threading.Thread.Sleep(1)
 
             End While
+            Button1.Enabled = True
 
             uiData_Temp1 = i8094MF_GET_LP(cardNo, iAxis)
 
