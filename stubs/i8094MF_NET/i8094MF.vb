@@ -13,7 +13,6 @@ Public Class i8094MF
     Private Class Axis
         Public Name As String
         Public LP As Integer
-        Public EP As Integer
         Public MaxV As UInteger
         Public V As UInteger
         Public ServoOn As Boolean
@@ -109,7 +108,6 @@ Public Class i8094MF
     End Sub
 
     Public Shared Sub i8094MF_SET_EP(ByVal cardNo As UShort, ByVal axis As UShort, ByVal data As Integer)
-        AxesOf(cardNo, axis).ForEach(Sub(a) a.EP = data)
     End Sub
 
     Public Shared Sub i8094MF_SERVO_ON(ByVal cardNo As UShort, ByVal axis As UShort)
