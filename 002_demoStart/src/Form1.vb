@@ -104,7 +104,7 @@ Public Class Form1
         ' something other than NO.
         Button4.Enabled = False
         While i8094MF_STOP_WAIT(cardNo, AXIS) = NO
-            i8094MF_NET.i8094MF.system.DoEvents()
+            Application.DoEvents()
             System.Threading.Thread.Sleep(1)
             TextBox2.Text = i8094MF_GET_LP(cardNo, AXIS_X)
         End While

@@ -161,12 +161,5 @@ Public Class i8094MF
         Return code
     End Function
 
-    ' The C# forms call i8094MF.system.DoEvents(); it hands on to Windows Forms.
-    Public Class system
-        Public Shared Sub DoEvents()
-            Global.System.Windows.Forms.Application.DoEvents()
-        End Sub
-    End Class
-
 End Class
 End Namespace

@@ -101,7 +101,7 @@ namespace demo_first
 				button1.Enabled = false;
 				while(i8094MF.i8094MF_STOP_WAIT(cardNo,t_axis)==NO)//.等待该轴停止移动
 				{
-					i8094MF.system.DoEvents();
+					Application.DoEvents();
 					System.Threading.Thread.Sleep(1);
 				}
 				button1.Enabled = true;

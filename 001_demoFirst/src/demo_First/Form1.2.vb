@@ -77,7 +77,7 @@ Partial Public Class Form1
             ' and each pass sleeps 1 ms.
             Button1.Enabled = False
             While i8094MF_STOP_WAIT(cardNo, AXIS_X) = 0
-                i8094MF_NET.i8094MF.system.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 Threading.Thread.Sleep(1)
             End While
             Button1.Enabled = True

@@ -73,7 +73,7 @@ namespace demo_first
 				button1.Enabled = false;
 				while( i8094MF.i8094MF_STOP_WAIT(cardNo,axis)==NO)
 				{
-					i8094MF.system.DoEvents();
+					Application.DoEvents();
 					System.Threading.Thread.Sleep(1);
 				}	
 				button1.Enabled = true;

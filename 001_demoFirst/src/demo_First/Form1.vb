@@ -132,7 +132,7 @@ Public Class Form1
             While (i8094MF_STOP_WAIT(cardNo, iAxis) = 0)
 
                 '// 메세지를 받을수 있을 때 까지 세타기법을 이용하여 대기  
-                i8094MF_NET.i8094MF.system.DoEvents()
+                System.Windows.Forms.Application.DoEvents()
                 System.Threading.Thread.Sleep(1)
 
             End While
