@@ -56,11 +56,11 @@ Public Class Form1
         i8094MF_SET_PULSE_MODE(cardNo, AXIS_XYZU, 2)
         i8094MF_SET_ALARM(cardNo, AXIS_XYZU, 0, 0)
         i8094MF_SET_ENCODER(cardNo, AXIS_XYZU, 0, 0, 0)
-        i8094MF_SET_MAX_V(cardNo, AXIS_XYZU, Convert.ToUInt32(16000))
+        i8094MF_SET_MAX_V(cardNo, AXIS_XYZU, 16000)
         i8094MF_EXD_DISABLE(cardNo, AXIS_XYZU)
         i8094MF_SET_LP(cardNo, AXIS_XYZU, 0)
         i8094MF_SET_EP(cardNo, AXIS_XYZU, 0)
-        i8094MF_SET_A(cardNo, AXIS_XYZU, Convert.ToUInt32(1000))
+        i8094MF_SET_A(cardNo, AXIS_XYZU, 1000)
         i8094MF_SERVO_ON(cardNo, AXIS_XYZU)
     End Sub
 
@@ -71,13 +71,13 @@ Public Class Form1
         ' Per-axis codes are read only when GET_ERROR equals YES. Any other value shows "No
         ' Error".
         If (result = YES) Then
-            result = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_X))
+            result = i8094MF_GET_ERROR_CODE(cardNo, AXIS_X)
             RtnStr = "Xerr:" & result & "  "
-            result = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y))
+            result = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y)
             RtnStr = RtnStr & "Yerr:" & result & "  "
-            result = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z))
+            result = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z)
             RtnStr = RtnStr & "Zerr:" & result & "  "
-            result = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_U))
+            result = i8094MF_GET_ERROR_CODE(cardNo, AXIS_U)
             RtnStr = RtnStr & "Uerr:" & result & "  "
             TextBox3.Text = RtnStr
         Else
@@ -92,11 +92,11 @@ Public Class Form1
         ' The start position is read before FIXED_MOVE, so TextBox1 holds the value from before
         ' the move.
         TextBox1.Text = i8094MF_GET_LP(cardNo, AXIS_X)
-        i8094MF_SET_MAX_V(cardNo, AXIS, Convert.ToUInt32(20000))
-        i8094MF_NORMAL_SPEED(cardNo, AXIS, Convert.ToUInt16(0))
-        i8094MF_SET_V(cardNo, AXIS, Convert.ToUInt32(20000))
-        i8094MF_SET_A(cardNo, AXIS, Convert.ToUInt32(100000))
-        i8094MF_SET_SV(cardNo, AXIS, Convert.ToUInt32(10))
+        i8094MF_SET_MAX_V(cardNo, AXIS, 20000)
+        i8094MF_NORMAL_SPEED(cardNo, AXIS, 0)
+        i8094MF_SET_V(cardNo, AXIS, 20000)
+        i8094MF_SET_A(cardNo, AXIS, 100000)
+        i8094MF_SET_SV(cardNo, AXIS, 10)
         i8094MF_SET_AO(cardNo, AXIS, 0)
         i8094MF_FIXED_MOVE(cardNo, AXIS, 10000)
 

@@ -50,11 +50,11 @@ Partial Public Class Form1
         i8094MF_SET_PULSE_MODE(cardNo, AXIS_XYZU, 2) ' < 设置脉冲模式
         i8094MF_SET_ALARM(cardNo, AXIS_XYZU, 0, 0) '设置ALARM信号
         i8094MF_SET_ENCODER(cardNo, AXIS_XYZU, 0, 0, 0) '设置Z信号
-        i8094MF_SET_MAX_V(cardNo, AXIS_XYZU, Convert.ToUInt32(16000)) '设置最大速度
+        i8094MF_SET_MAX_V(cardNo, AXIS_XYZU, 16000) '设置最大速度
         i8094MF_EXD_DISABLE(cardNo, AXIS_XYZU) '设置外部减速停止信号
         i8094MF_SET_LP(cardNo, AXIS_XYZU, 0) '清除坐标计数值
         i8094MF_SET_EP(cardNo, AXIS_XYZU, 0) '清除编码值
-        i8094MF_SET_A(cardNo, AXIS_XYZU, Convert.ToUInt32(1000)) '设置运动中的加速度速率
+        i8094MF_SET_A(cardNo, AXIS_XYZU, 1000) '设置运动中的加速度速率
         i8094MF_SERVO_ON(cardNo, AXIS_XYZU) 'Servo ON
 
         '取Erro_Status 的状态
@@ -65,11 +65,11 @@ Partial Public Class Form1
 
             ' These X settings come after the all-axis setup so they replace it: max speed 20000
             ' instead of 16000, acceleration 100000 instead of 1000.
-            i8094MF_SET_MAX_V(cardNo, AXIS_X, Convert.ToUInt32(20000)) '设置最大速度
-            i8094MF_NORMAL_SPEED(cardNo, AXIS_X, Convert.ToUInt16(0)) '设置起始速度
-            i8094MF_SET_V(cardNo, AXIS_X, Convert.ToUInt32(20000)) '设置速度
-            i8094MF_SET_A(cardNo, AXIS_X, Convert.ToUInt32(100000)) '设置加速度
-            i8094MF_SET_SV(cardNo, AXIS_X, Convert.ToUInt32(10))  '设置停止速度
+            i8094MF_SET_MAX_V(cardNo, AXIS_X, 20000) '设置最大速度
+            i8094MF_NORMAL_SPEED(cardNo, AXIS_X, 0) '设置起始速度
+            i8094MF_SET_V(cardNo, AXIS_X, 20000) '设置速度
+            i8094MF_SET_A(cardNo, AXIS_X, 100000) '设置加速度
+            i8094MF_SET_SV(cardNo, AXIS_X, 10)  '设置停止速度
             i8094MF_SET_AO(cardNo, AXIS_X, 0)  '设置停止时输出到DAC的值
             i8094MF_FIXED_MOVE(cardNo, AXIS_X, 10000)  '设置移动量,启动运动
 
@@ -85,10 +85,10 @@ Partial Public Class Form1
 
         Else
             ' Each read overwrites error_status, so only U's code is left.
-            error_status = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_X))
-            error_status = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y))
-            error_status = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z))
-            error_status = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_U))
+            error_status = i8094MF_GET_ERROR_CODE(cardNo, AXIS_X)
+            error_status = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y)
+            error_status = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z)
+            error_status = i8094MF_GET_ERROR_CODE(cardNo, AXIS_U)
         End If
 
     End Sub

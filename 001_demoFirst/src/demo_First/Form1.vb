@@ -95,17 +95,17 @@ Public Class Form1
         '//======================================================================================
 
         Dim iError As Int64 = 0
-        iError = CInt(i8094MF_GET_ERROR(cardNo))
+        iError = i8094MF_GET_ERROR(cardNo)
         ' Only a result of exactly 1 takes the error branch. Any other value starts the move.
         If (iError = 1) Then
             '//====================================================================
             '// 설정된 축에 대한 에러정보 조회. 
             '//====================================================================
 
-            iError = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_X))
-            iError = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y))
-            iError = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z))
-            iError = Convert.ToInt32(i8094MF_GET_ERROR_CODE(cardNo, AXIS_U))
+            iError = i8094MF_GET_ERROR_CODE(cardNo, AXIS_X)
+            iError = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Y)
+            iError = i8094MF_GET_ERROR_CODE(cardNo, AXIS_Z)
+            iError = i8094MF_GET_ERROR_CODE(cardNo, AXIS_U)
 
         Else
             iAxis = AXIS_X
