@@ -18,21 +18,21 @@ Partial Public Class Form1
     ''' Axis values are bit flags, and the combined masks are ORs of them, e.g. XZ = 1 Or 4 = 5,
     ''' XYZU = 15.
     ''' </summary>
-    Public AXIS_X As UInt16 = Convert.ToUInt16(01)
-    Public AXIS_Y As UInt16 = Convert.ToUInt16(02)
-    Public AXIS_Z As UInt16 = Convert.ToUInt16(04)
-    Public AXIS_U As UInt16 = Convert.ToUInt16(08)
-    Public AXIS_XY As UInt16 = Convert.ToUInt16(03)
-    Public AXIS_XZ As UInt16 = Convert.ToUInt16(05)
-    Public AXIS_XU As UInt16 = Convert.ToUInt16(09)
-    Public AXIS_YZ As UInt16 = Convert.ToUInt16(06)
-    Public AXIS_YU As UInt16 = Convert.ToUInt16(10)
-    Public AXIS_ZU As UInt16 = Convert.ToUInt16(12)
-    Public AXIS_XYZ As UInt16 = Convert.ToUInt16(07)
-    Public AXIS_XYU As UInt16 = Convert.ToUInt16(11)
-    Public AXIS_XZU As UInt16 = Convert.ToUInt16(13)
-    Public AXIS_YZU As UInt16 = Convert.ToUInt16(14)
-    Public AXIS_XYZU As UInt16 = Convert.ToUInt16(15)
+    Public AXIS_X As UInt16 = 1
+    Public AXIS_Y As UInt16 = 2
+    Public AXIS_Z As UInt16 = 4
+    Public AXIS_U As UInt16 = 8
+    Public AXIS_XY As UInt16 = 3
+    Public AXIS_XZ As UInt16 = 5
+    Public AXIS_XU As UInt16 = 9
+    Public AXIS_YZ As UInt16 = 6
+    Public AXIS_YU As UInt16 = 10
+    Public AXIS_ZU As UInt16 = 12
+    Public AXIS_XYZ As UInt16 = 7
+    Public AXIS_XYU As UInt16 = 11
+    Public AXIS_XZU As UInt16 = 13
+    Public AXIS_YZU As UInt16 = 14
+    Public AXIS_XYZU As UInt16 = 15
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
 
