@@ -56,7 +56,7 @@ Public Class Form1
         End If
 
         Dim iAxis As UInt16
-        Dim uiData_Temp1 As Int64
+        Dim iLogicPosition As Int64
 
         ' This runs on every click, so every setting below is applied again after each reset.
         Call i8094MF_RESET_CARD(cardNo)
@@ -138,7 +138,7 @@ Public Class Form1
             End While
             Button1.Enabled = True
 
-            uiData_Temp1 = i8094MF_GET_LP(cardNo, iAxis)
+            iLogicPosition = i8094MF_GET_LP(cardNo, iAxis)
 
         End If
 
