@@ -20,13 +20,12 @@ Public Class i8094MF
         Public Moving As Boolean
         Public MoveFrom As Integer
         Public MovePulses As Integer
-        Public MoveSpeed As UInteger
         Public MoveClock As Diagnostics.Stopwatch
 
         ' The logic position now: between start and end while a move runs; the move ends here.
         Public Function Position(ByVal cardNo As UShort) As Integer
             If Moving Then
-                Dim done As Long = CLng(Math.Floor(MoveClock.Elapsed.TotalSeconds * MoveSpeed))
+                Dim done As Long = CLng(Math.Floor(MoveClock.Elapsed.TotalSeconds * V))
                 If done < Math.Abs(MovePulses) Then Return MoveFrom + Math.Sign(MovePulses) * CInt(done)
                 Moving = False
                 LP = MoveFrom + MovePulses
@@ -121,7 +120,6 @@ Public Class i8094MF
             If a.ErrorCode = 0 Then
                 a.MoveFrom = a.Position(cardNo)
                 a.MovePulses = pulses
-                a.MoveSpeed = a.V
                 a.MoveClock = Diagnostics.Stopwatch.StartNew()
                 a.Moving = True
                 Console.WriteLine("card {0} axis {1}: move of {2} pulses from logic position {3}", cardNo, a.Name, pulses, a.MoveFrom)
